@@ -23,7 +23,7 @@ Module Module1
                 ' fpc takes the output name right after -o, with no space.
                 CMD = "fpc " & Src & " -O2 -o" & Dst
             Case Else
-                CMD = "@echo Couldn't find a compiler."
+                CMD = "@echo ""Couldn't find a compiler."""
         End Select
         Console.WriteLine("Compiling...")
         Dim P = New Process

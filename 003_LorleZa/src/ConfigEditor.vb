@@ -14,9 +14,8 @@ Public Class ConfigEditor
 
     Sub Load()
         Using sr As New StreamReader(m_ConfigName)
-            ' Lines are split on CRLF only, so a file with bare LF line endings loads as a single
-            ' line.
-            Lines = Split(sr.ReadToEnd, vbNewLine)
+            ' CRLF and bare LF line endings split alike; Save writes whichever the OS uses.
+            Lines = Split(Replace(sr.ReadToEnd, vbCrLf, vbLf), vbLf)
         End Using
     End Sub
 
