@@ -34,7 +34,7 @@ Public Class Form1
             If sfd.ShowDialog = DialogResult.OK Then
                 m_ini = sfd.FileName
                 ' This is only a warning; the file is still created under the chosen name.
-                If Split(sfd.FileName, "\").Last.ToLower() <> "config.ini" Then
+                If IO.Path.GetFileName(sfd.FileName).ToLower() <> "config.ini" Then
                     MsgBox("文件名必须为Config.ini", MsgBoxStyle.Critical, "错误")
                 End If
                 ' Opening and closing an empty writer creates the file, or empties an existing
@@ -62,6 +62,103 @@ Public Class Form1
 
     Public Sub ReTitle()
         Me.Text = IIf(m_Title <> "", m_Title & " - ", "") & "MIRELIA Judger控制台"
+    End Sub
+
+    Public Sub LoadIni()
+        ' IniLoaded stays False while the boxes are filled, so their handlers write nothing back.
+        IniLoaded = False
+        Ini = New ConfigEditor(m_ini)
+        m_Title = Ini("Settings", "Title")
+        m_ProblemNum = Val(Ini("Settings", "ProblemNum"))
+        m_StdIO = (Ini("Settings", "StdIO") = "1")
+        TextBox1.Text = m_Title
+        Label3.Text = m_ProblemNum
+        CheckBox1.Checked = m_StdIO
+        ListBox1.Items.Clear()
+        For i As Integer = 1 To m_ProblemNum
+            ListBox1.Items.Add(Ini("Problem " & i, "Name"))
+        Next
+        m_NowProblemNo = 0
+        LoadProblem()
+        ReTitle()
+        Button1.Enabled = True
+        Button2.Enabled = True
+        Button3.Enabled = True
+        IniLoaded = True
+    End Sub
+
+    Public Sub LoadProblem()
+        ' Problems are numbered from 1, so with no selection "Problem 0" is read and every box is
+        ' empty.
+        Dim Domain As String = "Problem " & m_NowProblemNo
+        ProbName.Text = Ini(Domain, "Name")
+        ProbID.Text = Ini(Domain, "ID")
+        ProbTestCase.Text = Ini(Domain, "TestCaseNum")
+        ProbTL.Text = Ini(Domain, "TimeLimit")
+    End Sub
+
+    Private Sub TextBox1_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IniLoaded = False Then Exit Sub
+        m_Title = TextBox1.Text
+        Ini("Settings", "Title") = m_Title
+        ReTitle()
+    End Sub
+
+    Private Sub ProbName_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IniLoaded = False OrElse m_NowProblemNo = 0 Then Exit Sub
+        Ini("Problem " & m_NowProblemNo, "Name") = ProbName.Text
+        ListBox1.Items(m_NowProblemNo - 1) = ProbName.Text
+    End Sub
+
+    Private Sub ProbID_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IniLoaded = False OrElse m_NowProblemNo = 0 Then Exit Sub
+        Ini("Problem " & m_NowProblemNo, "ID") = ProbID.Text
+    End Sub
+
+    Private Sub ProbTestCase_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IniLoaded = False OrElse m_NowProblemNo = 0 Then Exit Sub
+        Ini("Problem " & m_NowProblemNo, "TestCaseNum") = ProbTestCase.Text
+    End Sub
+
+    Private Sub ProbTL_LostFocus(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IniLoaded = False OrElse m_NowProblemNo = 0 Then Exit Sub
+        Ini("Problem " & m_NowProblemNo, "TimeLimit") = ProbTL.Text
+    End Sub
+
+    Private Sub CheckBox1_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IniLoaded = False Then Exit Sub
+        m_StdIO = CheckBox1.Checked
+        Ini("Settings", "StdIO") = IIf(m_StdIO, "1", "0")
+    End Sub
+
+    Private Sub Button2_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IniLoaded = False Then Exit Sub
+        m_ProblemNum = m_ProblemNum + 1
+        Dim Domain As String = "Problem " & m_ProblemNum
+        Ini(Domain, "Name") = ""
+        Ini(Domain, "ID") = ""
+        Ini(Domain, "TestCaseNum") = ""
+        Ini(Domain, "TimeLimit") = ""
+        Ini("Settings", "ProblemNum") = m_ProblemNum
+        Label3.Text = m_ProblemNum
+        ListBox1.Items.Add("")
+        ' Selecting the new entry loads it through ListBox1_SelectedIndexChanged.
+        ListBox1.SelectedIndex = m_ProblemNum - 1
+    End Sub
+
+    Private Sub Button3_Click(ByVal sender As Object, ByVal e As System.EventArgs)
+        If IniLoaded = False OrElse m_NowProblemNo = 0 Then Exit Sub
+        Ini.DomainDelete("Problem " & m_NowProblemNo)
+        ' The later problems move down by one, so the sections stay numbered 1 to ProblemNum.
+        For i As Integer = m_NowProblemNo + 1 To m_ProblemNum
+            Ini.DomainRename("Problem " & i, "Problem " & (i - 1))
+        Next
+        m_ProblemNum = m_ProblemNum - 1
+        Ini("Settings", "ProblemNum") = m_ProblemNum
+        Label3.Text = m_ProblemNum
+        ListBox1.Items.RemoveAt(m_NowProblemNo - 1)
+        m_NowProblemNo = ListBox1.SelectedIndex + 1
+        LoadProblem()
     End Sub
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
