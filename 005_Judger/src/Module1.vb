@@ -37,6 +37,7 @@ Module Module1
                 Dim Domain As String = "Problem " & No
                 Dim ID As String = Ini(Domain, "ID")
                 Dim TestCaseNum As Integer = Val(Ini(Domain, "TestCaseNum"))
+                Dim TimeLimit As Integer = Val(Ini(Domain, "TimeLimit"))
                 Dim Line As String = Path.GetFileName(Contestant) & " - " & Ini(Domain, "Name") & ":"
                 Dim Solved As Integer = 0
                 If Directory.Exists(Work) Then Directory.Delete(Work, True)
@@ -53,7 +54,7 @@ Module Module1
                             Dim Data As String = Path.Combine(Root, "Data", ID, ID & x)
                             Dim Output As String = Path.Combine(Work, ID & ".out")
                             If File.Exists(Output) Then File.Delete(Output)
-                            Dim Arguments As String = """" & ID & ".exe"" " & Val(Ini(Domain, "TimeLimit"))
+                            Dim Arguments As String = """" & ID & ".exe"" " & TimeLimit
                             If StdIO Then
                                 Arguments &= " """ & Data & ".in"" """ & Output & """"
                             Else
