@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Threading
 
 Module Module1
 
@@ -20,22 +21,28 @@ Module Module1
         Console.WriteLine("Running...")
         P.Start()
         Dim CT = Now
-        Dim Output As Task = Nothing
+        Dim Output As Thread = Nothing
         If UseFiles Then
             ' Input and output are copied on their own threads, so a program that reads or writes
             ' much can't stall the time limit below.
-            Dim OutFile As New FileStream(args(3), FileMode.Create)
-            Output = P.StandardOutput.BaseStream.CopyToAsync(OutFile).ContinueWith(Sub(t) OutFile.Close())
-            Task.Run(Sub()
-                         Try
-                             Using InFile As FileStream = File.OpenRead(args(2))
-                                 InFile.CopyTo(P.StandardInput.BaseStream)
-                             End Using
-                             P.StandardInput.Close()
-                         Catch ex As IOException
-                             ' The program ended before reading all its input.
-                         End Try
-                     End Sub)
+            Dim Input As New Thread(Sub()
+                                        Try
+                                            Using InFile As FileStream = File.OpenRead(args(2))
+                                                InFile.CopyTo(P.StandardInput.BaseStream)
+                                            End Using
+                                            P.StandardInput.Close()
+                                        Catch ex As IOException
+                                            ' The program ended before reading all its input.
+                                        End Try
+                                    End Sub)
+            Input.IsBackground = True
+            Input.Start()
+            Output = New Thread(Sub()
+                                    Using OutFile As FileStream = File.Create(args(3))
+                                        P.StandardOutput.BaseStream.CopyTo(OutFile)
+                                    End Using
+                                End Sub)
+            Output.Start()
         End If
         Dim Result As Integer = 0
         If Not P.WaitForExit(TimeLimit) Then
@@ -54,7 +61,7 @@ Module Module1
             Console.WriteLine("Run successful.")
         End If
         Console.WriteLine("Time usage: " & Fix(Now.Subtract(CT).TotalMilliseconds) & "ms")
-        If Output IsNot Nothing Then Output.Wait()
+        If Output IsNot Nothing Then Output.Join()
         Return Result
     End Function
 
