@@ -1,6 +1,10 @@
 Imports System.IO
 Imports Xunit
 
+' Form1Tests drive Windows Forms while the other tests start processes; under Mono the two at
+' once were seen to crash the test host, so the tests run one by one.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' Runs the suite's programs as their users do, in folders that each test makes.
 Module Common
 
