@@ -47,6 +47,11 @@ Public Class CompilerTests
         Assert.Equal(1, Run("Compiler.exe", "bad.c c bad.exe", Folder, Output))
         Assert.Contains("Compile fail.", Output)
         Assert.False(File.Exists(Path.Combine(Folder, "bad.exe")))
+        ' Errors far beyond a pipe's buffer are shown too, not ended as a time limit.
+        File.WriteAllText(Path.Combine(Folder, "bad.c"), String.Concat(Enumerable.Repeat("int main(){ oops }" & vbLf, 2000)))
+        Assert.Equal(1, Run("Compiler.exe", "bad.c c bad.exe", Folder, Output))
+        Assert.DoesNotContain("time limit exceeded", Output)
+        Assert.Contains("Compile fail.", Output)
     End Sub
 
     <Fact>

@@ -36,6 +36,10 @@ Module Module1
         P.StartInfo = PSI
         P.Start()
         Dim CT = Now
+        ' Both outputs are read while the compiler runs, so long error output cannot fill the pipe
+        ' and hold it up.
+        Dim ErrorText = P.StandardError.ReadToEndAsync()
+        Dim OutputText = P.StandardOutput.ReadToEndAsync()
         P.WaitForExit(5000)
         If Not P.HasExited Then
             ' Killing cmd.exe does not end the compiler processes it started, so those are ended
@@ -49,8 +53,8 @@ Module Module1
             End Try
             Console.WriteLine("Complie time limit exceeded.")
         End If
-        Console.WriteLine(P.StandardError.ReadToEnd())
-        Console.WriteLine(P.StandardOutput.ReadToEnd())
+        Console.WriteLine(ErrorText.Result)
+        Console.WriteLine(OutputText.Result)
         Console.WriteLine("Compile " & IIf(File.Exists(args(2)), "successful", "fail") & ".")
         ' Reported time is 500 ms less than measured, never below zero; 1800 ms elapsed prints
         ' 1300ms.
