@@ -183,21 +183,21 @@ Public Class Form1
     End Sub
 
     Private Sub ProbTL_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ProbTL.KeyPress
-        ' Only digits 0 to 9 are accepted; any other character is replaced before it reaches the
-        ' box.
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) Then
+        ' Only digits 0 to 9 and Backspace are accepted; any other character is replaced before it
+        ' reaches the box.
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> ControlChars.Back Then
             e.KeyChar = ""
         End If
     End Sub
 
     Private Sub ProbML_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs)
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> ControlChars.Back Then
             e.KeyChar = ""
         End If
     End Sub
 
     Private Sub ProbTestCase_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles ProbTestCase.KeyPress
-        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) Then
+        If (e.KeyChar < "0"c Or e.KeyChar > "9"c) And e.KeyChar <> ControlChars.Back Then
             e.KeyChar = ""
         End If
     End Sub
