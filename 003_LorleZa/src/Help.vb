@@ -14,11 +14,10 @@ Public Class Help
     End Sub
   
     ''' <summary>
-    ''' Activated fires every time this window regains focus, not just once. Each time, the page is
-    ''' rebuilt and DocumentText reloads it, so the scroll position and any followed anchor return
-    ''' to the top.
+    ''' Builds the page once, when the window loads, so coming back to the window keeps the scroll
+    ''' position and any followed anchor.
     ''' </summary>
-    Private Sub Help_Activated(sender As Object, e As System.EventArgs) Handles MyBase.Activated
+    Private Sub Help_Activated(sender As Object, e As System.EventArgs) Handles MyBase.Load
         '在这里创建帮助文档
         Dim _content As New StringBuilder
         ' The newlines added by AppendLine do not affect layout, because HTML collapses them.
@@ -249,8 +248,7 @@ Public Class Help
         _content.AppendLine("</body>")
         _content.AppendLine("</html>")
         _content.AppendLine("")
-        ' Nothing is shown until this assignment. It replaces whatever page the browser held
-        ' before, including one loaded on an earlier activation.
+        ' Nothing is shown until this assignment.
         WebBrowser1.DocumentText = _content.ToString()
     End Sub
 
