@@ -260,7 +260,6 @@ Public Class Form1
         ' written next to the config file and deleted again after the run.
         LoadFiles(ini_file.DirectoryName)
 
-        Dim statestr As String
         Dim cProcess As New System.Diagnostics.Process
         Dim cStartInfo As New System.Diagnostics.ProcessStartInfo(System.IO.Path.Combine(ini_file.DirectoryName, "Judger.exe"))
         cStartInfo.UseShellExecute = False
@@ -270,9 +269,7 @@ Public Class Form1
         cStartInfo.Arguments = """" & m_ini & """"
         cProcess.StartInfo = cStartInfo
         cProcess.Start()
-        statestr = ""
 
-        Dim state As String = ""
         ' Polls with DoEvents so the window keeps painting; Button1 is already disabled, so a
         ' second click cannot start another run meanwhile.
         While cProcess.HasExited = False
@@ -281,8 +278,7 @@ Public Class Form1
         End While
         Try
             Using sr As New System.IO.StreamReader(System.IO.Path.Combine(ini_file.DirectoryName, "Status.log"), System.Text.Encoding.Default)
-                state = sr.ReadToEnd()
-                Dim str() As String = Split(state, vbCrLf)
+                Dim str() As String = Split(sr.ReadToEnd(), vbCrLf)
                 ' Stops one short of the upper bound, so the piece after the last vbCrLf is never
                 ' listed; for a log that ends in vbCrLf that piece is empty.
                 For i As Integer = 0 To str.GetUpperBound(0) - 1
