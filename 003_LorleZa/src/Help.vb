@@ -17,7 +17,7 @@ Public Class Help
     ''' Builds the page once, when the window loads, so coming back to the window keeps the scroll
     ''' position and any followed anchor.
     ''' </summary>
-    Private Sub Help_Activated(sender As Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub BuildPage(sender As Object, e As System.EventArgs) Handles MyBase.Load
         '在这里创建帮助文档
         Dim _content As New StringBuilder
         ' The newlines added by AppendLine do not affect layout, because HTML collapses them.
